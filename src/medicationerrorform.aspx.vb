@@ -89,7 +89,7 @@ Partial Class NS_MedicationErrorForm
             _db.IT_CODE = hdnitcode.Value.Trim
             _db.MEC_DOSE = txtdosage.Value
             _db.DS_CODE = hdnfreq.Value
-            If Not DRPrequirementType.SelectedValue = "0" Then
+            If Not DRPrequirementType.SelectedValue = "S" Then
                 _db.MEC_ROUTE = DRPrequirementType.SelectedValue
             End If
             If chkwrongpatient.Checked.ToString.Trim Then
@@ -184,7 +184,7 @@ Partial Class NS_MedicationErrorForm
             _db.IT_CODE = hdnitcode.Value.Trim
             _db.MEC_DOSE = txtdosage.Value
             _db.DS_CODE = hdnfreq.Value
-            If Not DRPrequirementType.SelectedValue = "0" Then
+            If Not DRPrequirementType.SelectedValue = "S" Then
                 _db.MEC_ROUTE = DRPrequirementType.SelectedValue
             End If
 

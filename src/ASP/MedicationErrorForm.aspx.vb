@@ -7,6 +7,7 @@ Imports System.Web.UI.WebControls
 Namespace ASP
 Public Class ns_medicationerrorform_aspx
     Inherits NS_MedicationErrorForm
+    Implements System.Web.SessionState.IRequiresSessionState
 
     Private Shared __initialized As Boolean
     Private Shared __stringResource As Object
