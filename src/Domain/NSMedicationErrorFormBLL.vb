@@ -11,6 +11,13 @@ Namespace Cylaza.Mediware.CAS.Domain
             "mec_teprescerror", "mec_tedispenerror", "mec_teothers", "mec_ocnearmiss", "mec_ouadvevent", "mec_ousentevent",
             "mec_routeother", "mec_descrincident", "mec_immedaction", "mec_routecasanal", "mec_prventaction", "us_code", "men_slno"}
 
+        Private Shared ReadOnly InsertSql As String = "INSERT INTO medication_error (" & String.Join(", ", Columns) &
+            ") VALUES (" & String.Join(", ", Columns.Select(Function(column, index) "@p" & index)) & ")"
+
+        Private Shared ReadOnly UpdateSql As String = "UPDATE medication_error SET " &
+            String.Join(", ", Columns.Take(Columns.Length - 1).Select(Function(column, index) column & " = @p" & index)) &
+            " WHERE men_slno = @p" & (Columns.Length - 1)
+
         ''' <summary>The drug form's code in the words of the form's drop-down.</summary>
         Private Const RouteWords As String = "CASE m.mec_route WHEN 'I' THEN 'Injectable' WHEN 'T' THEN 'Tablet/Capsule' WHEN 'L' THEN 'Liquid' WHEN 'O' THEN 'Ointment/Cream' END AS mec_route"
 
@@ -27,18 +34,10 @@ Namespace Cylaza.Mediware.CAS.Domain
                 report.MEC_AEWRONGPAT, report.MEC_AEWRONGMED, report.MEC_AEWRONGDOSE, report.MEC_AEWRONGTIME, report.MEC_AEWRONGROUTE, report.MEC_TRANSVERROR,
                 report.MEC_TEPRESCERROR, report.MEC_TEDISPENERROR, report.MEC_TEOTHERS, report.MEC_OCNEARMISS, report.MEC_OUADVEVENT, report.MEC_OUSENTEVENT,
                 report.MEC_ROUTEOTHER, report.MEC_DESCRINCIDENT, report.MEC_IMMEDACTION, report.MEC_ROUTECASANAL, report.MEC_PRVENTACTION, report.US_CODE, report.MEN_SLNO}
-            Dim names(Columns.Length - 1) As String
-            Dim assignments(Columns.Length - 2) As String
-            For index As Integer = 0 To Columns.Length - 1
-                names(index) = "@p" & index
-                If index < Columns.Length - 1 Then
-                    assignments(index) = Columns(index) & " = @p" & index
-                End If
-            Next
             If mode = "S" Then
-                Return Execute("INSERT INTO medication_error (" & String.Join(", ", Columns) & ") VALUES (" & String.Join(", ", names) & ")", values) = 1
+                Return Execute(InsertSql, values) = 1
             ElseIf mode = "E" Then
-                Return Execute("UPDATE medication_error SET " & String.Join(", ", assignments) & " WHERE men_slno = @p" & (Columns.Length - 1), values) = 1
+                Return Execute(UpdateSql, values) = 1
             End If
             Return False
         End Function
