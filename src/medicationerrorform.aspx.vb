@@ -274,8 +274,10 @@ Partial Class NS_MedicationErrorForm
 
     Public Sub cleardata()
         txtmedication.Value = ""
+        hdnitcode.Value = ""
         txtdosage.Value = ""
         txtfrequency.Value = ""
+        hdnfreq.Value = ""
         DRPrequirementType.SelectedValue = "S"
         txtothers.Value = ""
         chkwrongpatient.Checked = False

@@ -61,6 +61,11 @@ Public Class FormTests
                      "mec_teprescerror", "mec_tedispenerror", "mec_teothers", "mec_ocnearmiss", "mec_ouadvevent", "mec_ousentevent"}.Select(Function(c) stored(c))))
         Assert.Equal({"Gave 10 ml", "Observed", "Unclear label", "Relabel"},
                      {stored("mec_descrincident"), stored("mec_immedaction"), stored("mec_routecasanal"), stored("mec_prventaction")})
+
+        ' A second report, after No to the print question, with the medicine and frequency left empty stores neither code.
+        client.Post("btnsave", "hdnmode", "S", "hidmenslno", "", "txt_Date", "12/12/2026", "txtdosage", "2")
+        Dim second As DataRow = Reports(user).Rows.Cast(Of DataRow).Single(Function(r) r("men_slno").ToString() <> stored("men_slno").ToString())
+        Assert.Equal({"", ""}, {second("it_code"), second("ds_code")})
     End Sub
 
     <Fact>
