@@ -46,7 +46,7 @@ Partial Class NS_MedicationErrorForm
                     span = span & _IPinfo.Rows(0)("DayAge").ToString() & "D"
                 End If
                 span = span & "</span>"
-                divLbl_PatientName.InnerHtml = _IPinfo.Rows(0)("PatientName") & ",    " & span
+                divLbl_PatientName.InnerHtml = Server.HtmlEncode(_IPinfo.Rows(0)("PatientName")) & ",    " & span
                 If Not IsDBNull(_IPinfo.Rows(0)("NursingStation")) Then
                     divLbl_NursingStation.InnerText = _IPinfo.Rows(0)("NursingStation")
                 End If
@@ -296,6 +296,7 @@ Partial Class NS_MedicationErrorForm
         txtimmediateaction.Value = ""
         txtrouteanalysis.Value = ""
         txtpreventiveaction.Value = ""
+        hdnmode.Value = "S"
     End Sub
 
     Protected Sub btSearch_Click(sender As Object, e As EventArgs) Handles btSearch.Click
@@ -327,6 +328,8 @@ Partial Class NS_MedicationErrorForm
                 DRPrequirementType.SelectedValue = "L"
             ElseIf dt.Rows(0)("MEC_ROUTE").ToString = "Ointment/Cream" Then
                 DRPrequirementType.SelectedValue = "O"
+            Else
+                DRPrequirementType.SelectedValue = "S"
             End If
             txtothers.Value = dt.Rows(0)("MEC_ROUTEOTHER").ToString
             If dt.Rows(0)("MEC_AEWRONGPAT").ToString = "Y" Then

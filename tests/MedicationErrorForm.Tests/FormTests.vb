@@ -33,6 +33,11 @@ Public Class FormTests
         Next
         Assert.Contains("id=""hdnmode"" type=""hidden"" value=""S""", html)
         Assert.Matches("name=""btnPreview""[^>]*disabled", html)
+
+        ' A name with markup characters is shown as written.
+        FormClient.Query("INSERT INTO inpatient (ip_no, pt_no, admitdate, sex, yearage, patientname, roomtype) VALUES ('IP1003', 'PT5003', @p0, 'F', 30, @p1, 'General') ON CONFLICT DO NOTHING",
+                         New Date(2026, 12, 14, 10, 0, 0), "Rani <Twin 2>")
+        Assert.Contains("Rani &lt;Twin 2&gt;,    <span>Female /30Y </span>", New FormClient().Open("/NS/MedicationErrorForm.aspx?Pt_No=PT5003&IpNo=IP1003").Html)
     End Sub
 
     <Fact>
@@ -101,7 +106,8 @@ Public Class FormTests
         Assert.Matches("11/12/2026\s*</td>\s*<td style="""">\s*Salbutamol Syrup 2 mg/5 ml\s*<input[^>]*value=""PT5002""[^>]*>\s*</td>\s*<td style="""" >\s*5\s*<input[^>]*>\s*</td>" &
                        "\s*<td style="""">\s*Three times daily\s*<input[^>]*hdnmenslno[^>]*value=""" & slno & """[^>]*>\s*</td>\s*<td style="""">\s*</td>\s*<td style="""">\s*with milk", list)
 
-        client.Post("SearchLoad", "hidmenslno", slno)
+        ' Drug form Liquid left on the form does not stay on a reopened report that has none.
+        client.Post("SearchLoad", "hidmenslno", slno, "DRPrequirementType", "L")
         Assert.Equal({"11/12/2026", "Salbutamol Syrup 2 mg/5 ml", "IT004", "5", "Three times daily", "TDS", "S", "with milk", "on", "on", "E", "Gave 10 ml", "Relabel"},
                      {"txt_Date", "txtmedication", "hdnitcode", "txtdosage", "txtfrequency", "hdnfreq", "DRPrequirementType", "txtothers",
                       "Chkdispensingerror", "Chkadverseevent", "hdnmode", "txtincident", "txtpreventiveaction"}.Select(Function(f) client.Fields(f)).ToArray())
@@ -112,6 +118,10 @@ Public Class FormTests
         Dim stored As DataRow = Reports(user).Rows.Cast(Of DataRow).Single()
         Assert.Equal({slno, "8", "O", "Y", "Y", "N"}, {stored("men_slno").ToString(), stored("mec_dose"), stored("mec_route"), stored("mec_aewrongtime"), stored("mec_tedispenerror"), stored("mec_aewrongdose")})
         Assert.Contains("Ointment/Cream", client.Post("btSearch").Html)
+
+        ' A new report on the form cleared after the update, the print question closed unanswered, is stored beside it.
+        client.Post("btnsave", "txt_Date", "13/12/2026", "txtdosage", "3")
+        Assert.Equal({"3", "8"}, Reports(user).Rows.Cast(Of DataRow).Select(Function(r) r("mec_dose").ToString()).OrderBy(Function(d) d).ToArray())
     End Sub
 
     <Fact>
