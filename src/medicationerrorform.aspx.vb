@@ -92,72 +92,72 @@ Partial Class NS_MedicationErrorForm
             If Not DRPrequirementType.SelectedValue = "S" Then
                 _db.MEC_ROUTE = DRPrequirementType.SelectedValue
             End If
-            If chkwrongpatient.Checked.ToString.Trim Then
+            If chkwrongpatient.Checked Then
                 _db.MEC_AEWRONGPAT = "Y"
             Else
                 _db.MEC_AEWRONGPAT = "N"
             End If
-            If Chkwrongmedication.Checked.ToString.Trim Then
+            If Chkwrongmedication.Checked Then
                 _db.MEC_AEWRONGMED = "Y"
             Else
                 _db.MEC_AEWRONGMED = "N"
             End If
-            If Chkwrongdose.Checked.ToString.Trim Then
+            If Chkwrongdose.Checked Then
                 _db.MEC_AEWRONGDOSE = "Y"
             Else
                 _db.MEC_AEWRONGDOSE = "N"
             End If
-            If Chkwrongtime.Checked.ToString.Trim Then
+            If Chkwrongtime.Checked Then
                 _db.MEC_AEWRONGTIME = "Y"
             Else
                 _db.MEC_AEWRONGTIME = "N"
             End If
-            If Chkwrongroute.Checked.ToString.Trim Then
+            If Chkwrongroute.Checked Then
                 _db.MEC_AEWRONGROUTE = "Y"
             Else
                 _db.MEC_AEWRONGROUTE = "N"
             End If
-            If Chktransactionerror.Checked.ToString.Trim Then
+            If Chktransactionerror.Checked Then
                 _db.MEC_TRANSVERROR = "Y"
             Else
                 _db.MEC_TRANSVERROR = "N"
             End If
-            If Chkprescribingerror.Checked.ToString.Trim Then
+            If Chkprescribingerror.Checked Then
                 _db.MEC_TEPRESCERROR = "Y"
             Else
                 _db.MEC_TEPRESCERROR = "N"
             End If
-            If Chkdispensingerror.Checked.ToString.Trim Then
+            If Chkdispensingerror.Checked Then
                 _db.MEC_TEDISPENERROR = "Y"
             Else
                 _db.MEC_TEDISPENERROR = "N"
             End If
-            If Chkothers.Checked.ToString.Trim Then
+            If Chkothers.Checked Then
                 _db.MEC_TEOTHERS = "Y"
             Else
                 _db.MEC_TEOTHERS = "N"
             End If
-            If Chknearmess.Checked.ToString.Trim Then
+            If Chknearmess.Checked Then
                 _db.MEC_OCNEARMISS = "Y"
             Else
                 _db.MEC_OCNEARMISS = "N"
             End If
-            If Chkadverseevent.Checked.ToString.Trim Then
+            If Chkadverseevent.Checked Then
                 _db.MEC_OUADVEVENT = "Y"
             Else
                 _db.MEC_OUADVEVENT = "N"
             End If
-            If Chksentinelevent.Checked.ToString.Trim Then
+            If Chksentinelevent.Checked Then
                 _db.MEC_OUSENTEVENT = "Y"
             Else
                 _db.MEC_OUSENTEVENT = "N"
             End If
 
-            _db.MEC_ROUTEOTHER = txtothers.Value.ToString.Trim
-            _db.MEC_DESCRINCIDENT = txtincident.Value.ToString.Trim
-            _db.MEC_IMMEDACTION = txtimmediateaction.Value.ToString.Trim
-            _db.MEC_ROUTECASANAL = txtrouteanalysis.Value.ToString.Trim
-            _db.MEC_PRVENTACTION = txtpreventiveaction.Value.ToString.Trim
+            _db.MEC_ROUTEOTHER = txtothers.Value.Trim
+            _db.MEC_DESCRINCIDENT = txtincident.Value.Trim
+            _db.MEC_IMMEDACTION = txtimmediateaction.Value.Trim
+            _db.MEC_ROUTECASANAL = txtrouteanalysis.Value.Trim
+            _db.MEC_PRVENTACTION = txtpreventiveaction.Value.Trim
             _db.US_CODE = Session("UserCode").ToString
             hdnmode.Value = "S"
             _IsSave = _NSMedicationbll.SaveMedicationError(_db, hdnmode.Value)
@@ -188,72 +188,72 @@ Partial Class NS_MedicationErrorForm
                 _db.MEC_ROUTE = DRPrequirementType.SelectedValue
             End If
 
-            If chkwrongpatient.Checked.ToString.Trim Then
+            If chkwrongpatient.Checked Then
                 _db.MEC_AEWRONGPAT = "Y"
             Else
                 _db.MEC_AEWRONGPAT = "N"
             End If
-            If Chkwrongmedication.Checked.ToString.Trim Then
+            If Chkwrongmedication.Checked Then
                 _db.MEC_AEWRONGMED = "Y"
             Else
                 _db.MEC_AEWRONGMED = "N"
             End If
-            If Chkwrongdose.Checked.ToString.Trim Then
+            If Chkwrongdose.Checked Then
                 _db.MEC_AEWRONGDOSE = "Y"
             Else
                 _db.MEC_AEWRONGDOSE = "N"
             End If
-            If Chkwrongtime.Checked.ToString.Trim Then
+            If Chkwrongtime.Checked Then
                 _db.MEC_AEWRONGTIME = "Y"
             Else
                 _db.MEC_AEWRONGTIME = "N"
             End If
-            If Chkwrongroute.Checked.ToString.Trim Then
+            If Chkwrongroute.Checked Then
                 _db.MEC_AEWRONGROUTE = "Y"
             Else
                 _db.MEC_AEWRONGROUTE = "N"
             End If
-            If Chktransactionerror.Checked.ToString.Trim Then
+            If Chktransactionerror.Checked Then
                 _db.MEC_TRANSVERROR = "Y"
             Else
                 _db.MEC_TRANSVERROR = "N"
             End If
-            If Chkprescribingerror.Checked.ToString.Trim Then
+            If Chkprescribingerror.Checked Then
                 _db.MEC_TEPRESCERROR = "Y"
             Else
                 _db.MEC_TEPRESCERROR = "N"
             End If
-            If Chkdispensingerror.Checked.ToString.Trim Then
+            If Chkdispensingerror.Checked Then
                 _db.MEC_TEDISPENERROR = "Y"
             Else
                 _db.MEC_TEDISPENERROR = "N"
             End If
-            If Chkothers.Checked.ToString.Trim Then
+            If Chkothers.Checked Then
                 _db.MEC_TEOTHERS = "Y"
             Else
                 _db.MEC_TEOTHERS = "N"
             End If
-            If Chknearmess.Checked.ToString.Trim Then
+            If Chknearmess.Checked Then
                 _db.MEC_OCNEARMISS = "Y"
             Else
                 _db.MEC_OCNEARMISS = "N"
             End If
-            If Chkadverseevent.Checked.ToString.Trim Then
+            If Chkadverseevent.Checked Then
                 _db.MEC_OUADVEVENT = "Y"
             Else
                 _db.MEC_OUADVEVENT = "N"
             End If
-            If Chksentinelevent.Checked.ToString.Trim Then
+            If Chksentinelevent.Checked Then
                 _db.MEC_OUSENTEVENT = "Y"
             Else
                 _db.MEC_OUSENTEVENT = "N"
             End If
 
-            _db.MEC_ROUTEOTHER = txtothers.Value.ToString.Trim
-            _db.MEC_DESCRINCIDENT = txtincident.Value.ToString.Trim
-            _db.MEC_IMMEDACTION = txtimmediateaction.Value.ToString.Trim
-            _db.MEC_ROUTECASANAL = txtrouteanalysis.Value.ToString.Trim
-            _db.MEC_PRVENTACTION = txtpreventiveaction.Value.ToString.Trim
+            _db.MEC_ROUTEOTHER = txtothers.Value.Trim
+            _db.MEC_DESCRINCIDENT = txtincident.Value.Trim
+            _db.MEC_IMMEDACTION = txtimmediateaction.Value.Trim
+            _db.MEC_ROUTECASANAL = txtrouteanalysis.Value.Trim
+            _db.MEC_PRVENTACTION = txtpreventiveaction.Value.Trim
             _db.US_CODE = Session("UserCode").ToString
             hdnmode.Value = "E"
             _IsSave = _NSMedicationbll.SaveMedicationError(_db, hdnmode.Value)
