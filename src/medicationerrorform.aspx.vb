@@ -25,17 +25,15 @@ Partial Class NS_MedicationErrorForm
         Try
 
             Dim _InPatientBLL As New Cylaza.Mediware.CAS.Domain.InPatientBLL
-            Dim _IPinfo As New DataTable
-            Dim _WardRoom As New DataTable
+            Dim _IPinfo As DataTable
 
             If Not (Request("IpNo") Is Nothing) Then
                 _IPinfo = _InPatientBLL.GetInPatientInfo(Request.QueryString("IpNo").ToString)
                 divLbl_pId.InnerText = Request.QueryString("Pt_No").ToString
                 divLbl_IpNo.InnerText = Request.QueryString("IpNo").ToString
-                Dim _gen As New GenFunction
-                divLbl_AdmitDate.InnerText = _gen.GetDateString(_IPinfo.Rows(0)("AdmitDate"), "dd/MM/yyyy hh:mm:ss tt")
+                divLbl_AdmitDate.InnerText = _genFun.GetDateString(_IPinfo.Rows(0)("AdmitDate"), "dd/MM/yyyy hh:mm:ss tt")
                 Dim span As String = "<span>"
-                span = span & _gen.GetGender(_IPinfo.Rows(0)("Sex")) & " /"
+                span = span & _genFun.GetGender(_IPinfo.Rows(0)("Sex")) & " /"
                 If Not IsDBNull(_IPinfo.Rows(0)("YearAge")) Then
                     span = span & _IPinfo.Rows(0)("YearAge").ToString() & "Y "
                 End If
@@ -78,10 +76,8 @@ Partial Class NS_MedicationErrorForm
     Private Function SaveMedication() As Boolean
         Try
             Dim _db As New Cylaza.Mediware.CAS.Core.MedicationErrorFormDto
-            Dim _IsSave As Boolean = False
             Dim _mEdate As Date
-            Dim serialno As String = _NSMedicationbll.Getslno()
-            _db.MEN_SLNO = serialno
+            _db.MEN_SLNO = _NSMedicationbll.Getslno()
             _db.PT_NO = Request.QueryString("Pt_No").ToString
             _db.IP_NO = Request.QueryString("IpNo").ToString
             _genFun.ConvertToDate(txt_Date.Value.Trim, _mEdate, "dd/MM/yyyy")
@@ -160,8 +156,7 @@ Partial Class NS_MedicationErrorForm
             _db.MEC_PRVENTACTION = txtpreventiveaction.Value.Trim
             _db.US_CODE = Session("UserCode").ToString
             hdnmode.Value = "S"
-            _IsSave = _NSMedicationbll.SaveMedicationError(_db, hdnmode.Value)
-            Return _IsSave
+            Return _NSMedicationbll.SaveMedicationError(_db, hdnmode.Value)
 
 
         Catch ex As Exception
@@ -174,7 +169,6 @@ Partial Class NS_MedicationErrorForm
     Private Function UpdateMedication() As Boolean
         Try
             Dim _db As New Cylaza.Mediware.CAS.Core.MedicationErrorFormDto
-            Dim _IsSave As Boolean = False
             Dim _mEdate As Date
             _db.MEN_SLNO = hidmenslno.Value
             _db.PT_NO = Request.QueryString("Pt_No").ToString
@@ -256,8 +250,7 @@ Partial Class NS_MedicationErrorForm
             _db.MEC_PRVENTACTION = txtpreventiveaction.Value.Trim
             _db.US_CODE = Session("UserCode").ToString
             hdnmode.Value = "E"
-            _IsSave = _NSMedicationbll.SaveMedicationError(_db, hdnmode.Value)
-            Return _IsSave
+            Return _NSMedicationbll.SaveMedicationError(_db, hdnmode.Value)
 
 
         Catch ex As Exception
@@ -300,8 +293,7 @@ Partial Class NS_MedicationErrorForm
     End Sub
 
     Protected Sub btSearch_Click(sender As Object, e As EventArgs) Handles btSearch.Click
-        Dim _searchload As New DataTable
-        _searchload = _NSMedicationbll.Getmedicationsearch(Request.QueryString("Pt_No").ToString)
+        Dim _searchload As DataTable = _NSMedicationbll.Getmedicationsearch(Request.QueryString("Pt_No").ToString)
         RunScript("$('#divOverlaymsg').show();")
         RunScript(" window.$('#SearchDivRPT').fadeIn(500);")
         RptSearch.DataSource = _searchload
@@ -405,16 +397,15 @@ Partial Class NS_MedicationErrorForm
 
     Protected Sub btnsave_Click(sender As Object, e As EventArgs) Handles btnsave.Click
 
-        Dim _Alert As New GenFunction
         Try
 
             If txt_Date.Value = "" Then
-                _Alert.RunScript(Me, "ShowError('Info','Please enter Date')", False)
+                _genFun.RunScript(Me, "ShowError('Info','Please enter Date')", False)
                 txt_Date.Focus()
                 Exit Sub
             End If
             If txtdosage.Value = "" Then
-                _Alert.RunScript(Me, "ShowError('Info','Select the Dosage')", False)
+                _genFun.RunScript(Me, "ShowError('Info','Select the Dosage')", False)
                 txtdosage.Focus()
                 Exit Sub
             End If
@@ -436,7 +427,7 @@ Partial Class NS_MedicationErrorForm
             End If
 
         Catch ex As Exception
-            _Alert.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+            _genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
         cleardata()
         btnPreview.Enabled = False
