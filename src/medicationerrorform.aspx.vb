@@ -75,88 +75,88 @@ Partial Class NS_MedicationErrorForm
 
     Private Function SaveMedication() As Boolean
         Try
-            Dim _db As New Cylaza.Mediware.CAS.Core.MedicationErrorFormDto
-            Dim _mEdate As Date
-            _db.MEN_SLNO = _NSMedicationbll.Getslno()
-            _db.PT_NO = Request.QueryString("Pt_No").ToString
-            _db.IP_NO = Request.QueryString("IpNo").ToString
-            _genFun.ConvertToDate(txt_Date.Value.Trim, _mEdate, "dd/MM/yyyy")
-            _db.MED_INCIDATE = _mEdate
-            _db.IT_CODE = hdnitcode.Value.Trim
-            _db.MEC_DOSE = txtdosage.Value
-            _db.DS_CODE = hdnfreq.Value
+            Dim _report As New Cylaza.Mediware.CAS.Core.MedicationErrorFormDto
+            Dim _incidentDate As Date
+            _report.MEN_SLNO = _NSMedicationbll.Getslno()
+            _report.PT_NO = Request.QueryString("Pt_No").ToString
+            _report.IP_NO = Request.QueryString("IpNo").ToString
+            _genFun.ConvertToDate(txt_Date.Value.Trim, _incidentDate, "dd/MM/yyyy")
+            _report.MED_INCIDATE = _incidentDate
+            _report.IT_CODE = hdnitcode.Value.Trim
+            _report.MEC_DOSE = txtdosage.Value
+            _report.DS_CODE = hdnfreq.Value
             If Not DRPrequirementType.SelectedValue = "S" Then
-                _db.MEC_ROUTE = DRPrequirementType.SelectedValue
+                _report.MEC_ROUTE = DRPrequirementType.SelectedValue
             End If
             If chkwrongpatient.Checked Then
-                _db.MEC_AEWRONGPAT = "Y"
+                _report.MEC_AEWRONGPAT = "Y"
             Else
-                _db.MEC_AEWRONGPAT = "N"
+                _report.MEC_AEWRONGPAT = "N"
             End If
             If Chkwrongmedication.Checked Then
-                _db.MEC_AEWRONGMED = "Y"
+                _report.MEC_AEWRONGMED = "Y"
             Else
-                _db.MEC_AEWRONGMED = "N"
+                _report.MEC_AEWRONGMED = "N"
             End If
             If Chkwrongdose.Checked Then
-                _db.MEC_AEWRONGDOSE = "Y"
+                _report.MEC_AEWRONGDOSE = "Y"
             Else
-                _db.MEC_AEWRONGDOSE = "N"
+                _report.MEC_AEWRONGDOSE = "N"
             End If
             If Chkwrongtime.Checked Then
-                _db.MEC_AEWRONGTIME = "Y"
+                _report.MEC_AEWRONGTIME = "Y"
             Else
-                _db.MEC_AEWRONGTIME = "N"
+                _report.MEC_AEWRONGTIME = "N"
             End If
             If Chkwrongroute.Checked Then
-                _db.MEC_AEWRONGROUTE = "Y"
+                _report.MEC_AEWRONGROUTE = "Y"
             Else
-                _db.MEC_AEWRONGROUTE = "N"
+                _report.MEC_AEWRONGROUTE = "N"
             End If
             If Chktransactionerror.Checked Then
-                _db.MEC_TRANSVERROR = "Y"
+                _report.MEC_TRANSVERROR = "Y"
             Else
-                _db.MEC_TRANSVERROR = "N"
+                _report.MEC_TRANSVERROR = "N"
             End If
             If Chkprescribingerror.Checked Then
-                _db.MEC_TEPRESCERROR = "Y"
+                _report.MEC_TEPRESCERROR = "Y"
             Else
-                _db.MEC_TEPRESCERROR = "N"
+                _report.MEC_TEPRESCERROR = "N"
             End If
             If Chkdispensingerror.Checked Then
-                _db.MEC_TEDISPENERROR = "Y"
+                _report.MEC_TEDISPENERROR = "Y"
             Else
-                _db.MEC_TEDISPENERROR = "N"
+                _report.MEC_TEDISPENERROR = "N"
             End If
             If Chkothers.Checked Then
-                _db.MEC_TEOTHERS = "Y"
+                _report.MEC_TEOTHERS = "Y"
             Else
-                _db.MEC_TEOTHERS = "N"
+                _report.MEC_TEOTHERS = "N"
             End If
             If Chknearmess.Checked Then
-                _db.MEC_OCNEARMISS = "Y"
+                _report.MEC_OCNEARMISS = "Y"
             Else
-                _db.MEC_OCNEARMISS = "N"
+                _report.MEC_OCNEARMISS = "N"
             End If
             If Chkadverseevent.Checked Then
-                _db.MEC_OUADVEVENT = "Y"
+                _report.MEC_OUADVEVENT = "Y"
             Else
-                _db.MEC_OUADVEVENT = "N"
+                _report.MEC_OUADVEVENT = "N"
             End If
             If Chksentinelevent.Checked Then
-                _db.MEC_OUSENTEVENT = "Y"
+                _report.MEC_OUSENTEVENT = "Y"
             Else
-                _db.MEC_OUSENTEVENT = "N"
+                _report.MEC_OUSENTEVENT = "N"
             End If
 
-            _db.MEC_ROUTEOTHER = txtothers.Value.Trim
-            _db.MEC_DESCRINCIDENT = txtincident.Value.Trim
-            _db.MEC_IMMEDACTION = txtimmediateaction.Value.Trim
-            _db.MEC_ROUTECASANAL = txtrouteanalysis.Value.Trim
-            _db.MEC_PRVENTACTION = txtpreventiveaction.Value.Trim
-            _db.US_CODE = Session("UserCode").ToString
+            _report.MEC_ROUTEOTHER = txtothers.Value.Trim
+            _report.MEC_DESCRINCIDENT = txtincident.Value.Trim
+            _report.MEC_IMMEDACTION = txtimmediateaction.Value.Trim
+            _report.MEC_ROUTECASANAL = txtrouteanalysis.Value.Trim
+            _report.MEC_PRVENTACTION = txtpreventiveaction.Value.Trim
+            _report.US_CODE = Session("UserCode").ToString
             hdnmode.Value = "S"
-            Return _NSMedicationbll.SaveMedicationError(_db, hdnmode.Value)
+            Return _NSMedicationbll.SaveMedicationError(_report, hdnmode.Value)
 
 
         Catch ex As Exception
@@ -168,89 +168,89 @@ Partial Class NS_MedicationErrorForm
 
     Private Function UpdateMedication() As Boolean
         Try
-            Dim _db As New Cylaza.Mediware.CAS.Core.MedicationErrorFormDto
-            Dim _mEdate As Date
-            _db.MEN_SLNO = hidmenslno.Value
-            _db.PT_NO = Request.QueryString("Pt_No").ToString
-            _db.IP_NO = Request.QueryString("IpNo").ToString
-            _genFun.ConvertToDate(txt_Date.Value.Trim, _mEdate, "dd/MM/yyyy")
-            _db.MED_INCIDATE = _mEdate
-            _db.IT_CODE = hdnitcode.Value.Trim
-            _db.MEC_DOSE = txtdosage.Value
-            _db.DS_CODE = hdnfreq.Value
+            Dim _report As New Cylaza.Mediware.CAS.Core.MedicationErrorFormDto
+            Dim _incidentDate As Date
+            _report.MEN_SLNO = hidmenslno.Value
+            _report.PT_NO = Request.QueryString("Pt_No").ToString
+            _report.IP_NO = Request.QueryString("IpNo").ToString
+            _genFun.ConvertToDate(txt_Date.Value.Trim, _incidentDate, "dd/MM/yyyy")
+            _report.MED_INCIDATE = _incidentDate
+            _report.IT_CODE = hdnitcode.Value.Trim
+            _report.MEC_DOSE = txtdosage.Value
+            _report.DS_CODE = hdnfreq.Value
             If Not DRPrequirementType.SelectedValue = "S" Then
-                _db.MEC_ROUTE = DRPrequirementType.SelectedValue
+                _report.MEC_ROUTE = DRPrequirementType.SelectedValue
             End If
 
             If chkwrongpatient.Checked Then
-                _db.MEC_AEWRONGPAT = "Y"
+                _report.MEC_AEWRONGPAT = "Y"
             Else
-                _db.MEC_AEWRONGPAT = "N"
+                _report.MEC_AEWRONGPAT = "N"
             End If
             If Chkwrongmedication.Checked Then
-                _db.MEC_AEWRONGMED = "Y"
+                _report.MEC_AEWRONGMED = "Y"
             Else
-                _db.MEC_AEWRONGMED = "N"
+                _report.MEC_AEWRONGMED = "N"
             End If
             If Chkwrongdose.Checked Then
-                _db.MEC_AEWRONGDOSE = "Y"
+                _report.MEC_AEWRONGDOSE = "Y"
             Else
-                _db.MEC_AEWRONGDOSE = "N"
+                _report.MEC_AEWRONGDOSE = "N"
             End If
             If Chkwrongtime.Checked Then
-                _db.MEC_AEWRONGTIME = "Y"
+                _report.MEC_AEWRONGTIME = "Y"
             Else
-                _db.MEC_AEWRONGTIME = "N"
+                _report.MEC_AEWRONGTIME = "N"
             End If
             If Chkwrongroute.Checked Then
-                _db.MEC_AEWRONGROUTE = "Y"
+                _report.MEC_AEWRONGROUTE = "Y"
             Else
-                _db.MEC_AEWRONGROUTE = "N"
+                _report.MEC_AEWRONGROUTE = "N"
             End If
             If Chktransactionerror.Checked Then
-                _db.MEC_TRANSVERROR = "Y"
+                _report.MEC_TRANSVERROR = "Y"
             Else
-                _db.MEC_TRANSVERROR = "N"
+                _report.MEC_TRANSVERROR = "N"
             End If
             If Chkprescribingerror.Checked Then
-                _db.MEC_TEPRESCERROR = "Y"
+                _report.MEC_TEPRESCERROR = "Y"
             Else
-                _db.MEC_TEPRESCERROR = "N"
+                _report.MEC_TEPRESCERROR = "N"
             End If
             If Chkdispensingerror.Checked Then
-                _db.MEC_TEDISPENERROR = "Y"
+                _report.MEC_TEDISPENERROR = "Y"
             Else
-                _db.MEC_TEDISPENERROR = "N"
+                _report.MEC_TEDISPENERROR = "N"
             End If
             If Chkothers.Checked Then
-                _db.MEC_TEOTHERS = "Y"
+                _report.MEC_TEOTHERS = "Y"
             Else
-                _db.MEC_TEOTHERS = "N"
+                _report.MEC_TEOTHERS = "N"
             End If
             If Chknearmess.Checked Then
-                _db.MEC_OCNEARMISS = "Y"
+                _report.MEC_OCNEARMISS = "Y"
             Else
-                _db.MEC_OCNEARMISS = "N"
+                _report.MEC_OCNEARMISS = "N"
             End If
             If Chkadverseevent.Checked Then
-                _db.MEC_OUADVEVENT = "Y"
+                _report.MEC_OUADVEVENT = "Y"
             Else
-                _db.MEC_OUADVEVENT = "N"
+                _report.MEC_OUADVEVENT = "N"
             End If
             If Chksentinelevent.Checked Then
-                _db.MEC_OUSENTEVENT = "Y"
+                _report.MEC_OUSENTEVENT = "Y"
             Else
-                _db.MEC_OUSENTEVENT = "N"
+                _report.MEC_OUSENTEVENT = "N"
             End If
 
-            _db.MEC_ROUTEOTHER = txtothers.Value.Trim
-            _db.MEC_DESCRINCIDENT = txtincident.Value.Trim
-            _db.MEC_IMMEDACTION = txtimmediateaction.Value.Trim
-            _db.MEC_ROUTECASANAL = txtrouteanalysis.Value.Trim
-            _db.MEC_PRVENTACTION = txtpreventiveaction.Value.Trim
-            _db.US_CODE = Session("UserCode").ToString
+            _report.MEC_ROUTEOTHER = txtothers.Value.Trim
+            _report.MEC_DESCRINCIDENT = txtincident.Value.Trim
+            _report.MEC_IMMEDACTION = txtimmediateaction.Value.Trim
+            _report.MEC_ROUTECASANAL = txtrouteanalysis.Value.Trim
+            _report.MEC_PRVENTACTION = txtpreventiveaction.Value.Trim
+            _report.US_CODE = Session("UserCode").ToString
             hdnmode.Value = "E"
-            Return _NSMedicationbll.SaveMedicationError(_db, hdnmode.Value)
+            Return _NSMedicationbll.SaveMedicationError(_report, hdnmode.Value)
 
 
         Catch ex As Exception
